@@ -35,24 +35,24 @@ Friend Module StandIns
         Return welcome
     End Function
 
-    Private ReadOnly Work As New Concurrent.BlockingCollection(Of Action)
-    Private ReadOnly UiThread As Thread = StartUiThread()
+    Private ReadOnly Work As Concurrent.BlockingCollection(Of Action) = StartUiThread()
 
     ''' <summary>
     ''' One thread stands for the program's UI thread in every test: Mono's Windows Forms posts
     ''' back to the first thread that made a control.
     ''' </summary>
-    Private Function StartUiThread() As Thread
+    Private Function StartUiThread() As Concurrent.BlockingCollection(Of Action)
+        Dim queue As New Concurrent.BlockingCollection(Of Action)
         Dim ui As New Thread(
             Sub()
-                For Each steps As Action In Work.GetConsumingEnumerable()
+                For Each steps As Action In queue.GetConsumingEnumerable()
                     steps()
                 Next
             End Sub)
         ui.IsBackground = True
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
-        Return ui
+        Return queue
     End Function
 
     ''' <summary>
