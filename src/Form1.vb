@@ -21,15 +21,9 @@ Public Class Form1
         CheckBox1.Visible = False
         Label3.Visible = False
         LinkLabel1.Visible = False
-        ' Strips the executable's file name from its full path to leave the folder with a trailing
-        ' backslash, e.g. "C:\Dl\GFInstaller.exe" becomes "C:\Dl\". Only the six casings listed
-        ' here are removed.
-        appdirectory = appdirectory.Replace("GFINSTALLER.EXE", "")
-        appdirectory = appdirectory.Replace("gfinstaller.EXE", "")
-        appdirectory = appdirectory.Replace("GFINSTALLER.exe", "")
-        appdirectory = appdirectory.Replace("gfinstaller.exe", "")
-        appdirectory = appdirectory.Replace("GFInstaller.exe", "")
-        appdirectory = appdirectory.Replace("GFInstaller.EXE", "")
+        ' Keeps the folder of the executable's full path, with a trailing separator, whatever the
+        ' executable is named, e.g. "C:\Dl\GFInstaller (1).exe" becomes "C:\Dl\".
+        appdirectory = IO.Path.GetDirectoryName(appdirectory) & IO.Path.DirectorySeparatorChar
         ' Navigate is asynchronous: the answer is handled in WebBrowser1_DocumentCompleted, after
         ' the rest of this method has run. Until then both buttons stay disabled, so the user
         ' cannot accept or decline before a country is known.
@@ -376,6 +370,8 @@ Public Class Form1
             My.Settings.Save()
         End If
         
+        ' At most one toolbar key is open here: the second path is opened only when the first is absent.
+        If regVersion IsNot Nothing Then regVersion.Close()
   
     End Sub
 

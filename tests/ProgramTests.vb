@@ -7,11 +7,13 @@ Public Class ProgramTests
     ''' <summary>
     ''' Starts the program, waits for its welcome screen and for the lookup's answer to be saved, and
     ''' runs the steps with the process and the screen's window; the process is killed after them.
+    ''' The executable may be saved under another name, as a browser numbers a second download.
     ''' </summary>
-    Private Shared Sub RunProgram(steps As Action(Of Process, String))
+    Private Shared Sub RunProgram(steps As Action(Of Process, String), Optional executable As String = "GFInstaller.exe")
         Arrange("US", Nothing)
         Dim home As String = Directory.CreateDirectory(Path.Combine(Folder, Path.GetRandomFileName())).FullName
-        Dim info As New ProcessStartInfo("mono", "GFInstaller.exe") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
+        If executable <> "GFInstaller.exe" Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GFInstaller.exe"), Path.Combine(AppDomain.CurrentDomain.BaseDirectory, executable), True)
+        Dim info As New ProcessStartInfo("mono", """" & executable & """") With {.UseShellExecute = False, .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory}
         info.EnvironmentVariables("HOME") = home
         Using program As Process = Process.Start(info)
             Try
@@ -83,13 +85,15 @@ Public Class ProgramTests
             End Sub)
     End Sub
 
-    <Fact>
-    Public Sub ClosingTheWelcomeScreenEndsTheProgram()
+    <Theory>
+    <InlineData("GFInstaller.exe")>
+    <InlineData("GFInstaller (1).exe")>
+    Public Sub ClosingTheWelcomeScreenEndsTheProgram(executable As String)
         RunProgram(
             Sub(program, window)
                 CloseWindow(window)
                 Assert.True(program.WaitForExit(15000))
                 Assert.Equal(0, program.ExitCode)
-            End Sub)
+            End Sub, executable)
     End Sub
 End Class
