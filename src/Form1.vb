@@ -55,7 +55,7 @@ Public Class Form1
             terms = "http://www.startnow.com/terms/bing/"
             ' OpenSubKey returns Nothing when the key is absent, so Nothing means the toolbar is
             ' not yet installed and the offer is shown. The key is opened read-only.
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\\Zugo", False)
+            regVersion = Registry.CurrentUser.OpenSubKey("Software\Zugo", False)
             If regVersion Is Nothing Then
 
                 My.Settings.ShowZugo = "True"
@@ -95,11 +95,11 @@ Public Class Form1
             ' The UK, DE, ES, FR and BR branches share the same terms page and key checks. They
             ' differ only in the Country value saved.
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\\alot", False)
+            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
             If regVersion Is Nothing Then
                 ' A key under either this path or Software\alot counts as already installed. The
                 ' offer appears only when both are absent.
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\\AppDataLow\\Software\\alot", False)
+                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
                 If regVersion Is Nothing Then
 
@@ -148,9 +148,9 @@ Public Class Form1
             End If
         ElseIf WebBrowser1.DocumentText.Contains("DE") Then
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\\alot", False)
+            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
             If regVersion Is Nothing Then
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\\AppDataLow\\Software\\alot", False)
+                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
                 If regVersion Is Nothing Then
 
@@ -199,9 +199,9 @@ Public Class Form1
             End If
         ElseIf WebBrowser1.DocumentText.Contains("ES") Then
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\\alot", False)
+            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
             If regVersion Is Nothing Then
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\\AppDataLow\\Software\\alot", False)
+                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
                 If regVersion Is Nothing Then
 
@@ -250,9 +250,9 @@ Public Class Form1
             End If
         ElseIf WebBrowser1.DocumentText.Contains("FR") Then
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\\alot", False)
+            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
             If regVersion Is Nothing Then
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\\AppDataLow\\Software\\alot", False)
+                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
                 If regVersion Is Nothing Then
 
@@ -301,9 +301,9 @@ Public Class Form1
             End If
         ElseIf WebBrowser1.DocumentText.Contains("BR") Then
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\\alot", False)
+            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
             If regVersion Is Nothing Then
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\\AppDataLow\\Software\\alot", False)
+                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
                 If regVersion Is Nothing Then
 
