@@ -6,7 +6,7 @@ Imports Microsoft.Win32
 ''' </summary>
 Public Class Form1
     Dim appdirectory As String = Application.ExecutablePath
-    Dim regVersion As Microsoft.Win32.RegistryKey
+    Dim toolbarKey As RegistryKey
     Dim terms As String
     ''' <summary>
     ''' Exits the whole application, not just this form. Panel3_Click only hides this form, so
@@ -55,8 +55,8 @@ Public Class Form1
             terms = "http://www.startnow.com/terms/bing/"
             ' OpenSubKey returns Nothing when the key is absent, so Nothing means the toolbar is
             ' not yet installed and the offer is shown. The key is opened read-only.
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\Zugo", False)
-            If regVersion Is Nothing Then
+            toolbarKey = Registry.CurrentUser.OpenSubKey("Software\Zugo", False)
+            If toolbarKey Is Nothing Then
 
                 My.Settings.ShowZugo = "True"
                 My.Settings.Save()
@@ -95,13 +95,13 @@ Public Class Form1
             ' The UK, DE, ES, FR and BR branches share the same terms page and key checks. They
             ' differ only in the Country value saved.
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
-            If regVersion Is Nothing Then
+            toolbarKey = Registry.CurrentUser.OpenSubKey("Software\alot", False)
+            If toolbarKey Is Nothing Then
                 ' A key under either this path or Software\alot counts as already installed. The
                 ' offer appears only when both are absent.
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
+                toolbarKey = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
-                If regVersion Is Nothing Then
+                If toolbarKey Is Nothing Then
 
                     My.Settings.ShowZugo = "True"
                     My.Settings.Save()
@@ -148,11 +148,11 @@ Public Class Form1
             End If
         ElseIf WebBrowser1.DocumentText.Contains("DE") Then
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
-            If regVersion Is Nothing Then
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
+            toolbarKey = Registry.CurrentUser.OpenSubKey("Software\alot", False)
+            If toolbarKey Is Nothing Then
+                toolbarKey = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
-                If regVersion Is Nothing Then
+                If toolbarKey Is Nothing Then
 
                     My.Settings.ShowZugo = "True"
                     My.Settings.Save()
@@ -199,11 +199,11 @@ Public Class Form1
             End If
         ElseIf WebBrowser1.DocumentText.Contains("ES") Then
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
-            If regVersion Is Nothing Then
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
+            toolbarKey = Registry.CurrentUser.OpenSubKey("Software\alot", False)
+            If toolbarKey Is Nothing Then
+                toolbarKey = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
-                If regVersion Is Nothing Then
+                If toolbarKey Is Nothing Then
 
                     My.Settings.ShowZugo = "True"
                     My.Settings.Save()
@@ -250,11 +250,11 @@ Public Class Form1
             End If
         ElseIf WebBrowser1.DocumentText.Contains("FR") Then
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
-            If regVersion Is Nothing Then
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
+            toolbarKey = Registry.CurrentUser.OpenSubKey("Software\alot", False)
+            If toolbarKey Is Nothing Then
+                toolbarKey = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
-                If regVersion Is Nothing Then
+                If toolbarKey Is Nothing Then
 
                     My.Settings.ShowZugo = "True"
                     My.Settings.Save()
@@ -301,11 +301,11 @@ Public Class Form1
             End If
         ElseIf WebBrowser1.DocumentText.Contains("BR") Then
             terms = "http://toolbar.alot.com/terms-of-use"
-            regVersion = Registry.CurrentUser.OpenSubKey("Software\alot", False)
-            If regVersion Is Nothing Then
-                regVersion = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
+            toolbarKey = Registry.CurrentUser.OpenSubKey("Software\alot", False)
+            If toolbarKey Is Nothing Then
+                toolbarKey = Registry.CurrentUser.OpenSubKey("Software\AppDataLow\Software\alot", False)
 
-                If regVersion Is Nothing Then
+                If toolbarKey Is Nothing Then
 
                     My.Settings.ShowZugo = "True"
                     My.Settings.Save()
@@ -371,7 +371,7 @@ Public Class Form1
         End If
         
         ' At most one toolbar key is open here: the second path is opened only when the first is absent.
-        If regVersion IsNot Nothing Then regVersion.Close()
+        If toolbarKey IsNot Nothing Then toolbarKey.Close()
   
     End Sub
 
